@@ -7,6 +7,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class insurance_approvedrequests_aspx
         Inherits Global.PF_PFeedBackGeneration
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -86,11 +87,11 @@ Namespace ASP
             parser.AddParsedSubObject(styleLink2)
             styleLink3 = __BuildControl__control6()
             parser.AddParsedSubObject(styleLink3)
-            ' The head's resource chunk starts at offset 0 and runs 63560 characters. The panel's
-            ' first chunk begins at exactly 63560, so the chunks cover the string resource in
+            ' The head's resource chunk starts at offset 0 and runs 1223 characters. The panel's
+            ' first chunk begins at exactly 1223, so the chunks cover the string resource in
             ' order with no gaps. It is added after the three stylesheet links, so it follows them
             ' in the head.
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 63560, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 1223, True))
             Return pageHead
         End Function
 
@@ -192,19 +193,19 @@ Namespace ASP
             Dim fromDateInput, toDateInput As HtmlInputText
             Dim printButton As ImageButton
             Dim parser As IParserAccessor = ctrl
-            ' The offsets continue from the head: 63560+779 = 64339, 64339+308 = 64647, 64647+575
-            ' = 65222, and 65222+1968 = 67190, where the form's chunk begins. Chunks and controls
+            ' The offsets continue from the head: 1223+142 = 1365, 1365+75 = 1440, 1440+34
+            ' = 1474, and 1474+69 = 1543, where the form's chunk begins. Chunks and controls
             ' alternate, so the markup around each input depends on this order.
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(63560, 779, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1223, 142, True))
             fromDateInput = __BuildControltxtFDate()
             parser.AddParsedSubObject(fromDateInput)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(64339, 308, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1365, 75, True))
             toDateInput = __BuildControltxtTDate()
             parser.AddParsedSubObject(toDateInput)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(64647, 575, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1440, 34, True))
             printButton = __BuildControlimgbtn_pdf()
             parser.AddParsedSubObject(printButton)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(65222, 1968, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1474, 69, True))
         End Sub
 
         <DebuggerNonUserCode()>
@@ -215,7 +216,7 @@ Namespace ASP
             ' this template. Until then txtFDate, txtTDate and imgbtn_pdf stay Nothing.
             panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control8))
             panel.ID = "UpdatePanel1"
-            CType(panel, IAttributeAccessor).SetAttribute("style", "width:100%; height: 100%; box-sizing: border-box;")
+            TryCast(CObj(panel), IAttributeAccessor)?.SetAttribute("style", "width:100%; height: 100%; box-sizing: border-box;")
             Return panel
         End Function
 
@@ -359,12 +360,12 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "         "))
             progress = __BuildControlUpdateProgess1()
             parser.AddParsedSubObject(progress)
-            ' This chunk runs from 67190 to 67190+529 = 67719, where the next chunk begins. That
-            ' one ends at 67719+447 = 68166.
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(67190, 529, True))
+            ' This chunk runs from 1543 to 1543+37 = 1580, where the next chunk begins. That
+            ' one ends at 1580+42 = 1622.
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1543, 37, True))
             panel = __BuildControlUpdatePanel1()
             parser.AddParsedSubObject(panel)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(67719, 447, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1580, 42, True))
             valueHidden = __BuildControlhidden_value()
             parser.AddParsedSubObject(valueHidden)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
