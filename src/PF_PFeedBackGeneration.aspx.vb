@@ -22,6 +22,7 @@ Partial Class PF_PFeedBackGeneration
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim sm As ScriptManager = ScriptManager.GetCurrent(Page)
         sm.RegisterPostBackControl(imgbtn_pdf)
+        imgbtn_pdf.Visible = True
         Dim objGen As New GenFunction
         objGen.CheckSession()
         Dim FromDate As DateTime = Nothing

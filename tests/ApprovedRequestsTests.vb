@@ -88,4 +88,28 @@ Public Class ApprovedRequestsTests
         Assert.Equal(302, result.Status)
         Assert.Equal("/Insurance/" & page, result.Location)
     End Sub
+
+    <Fact>
+    Public Sub PrintButtonSavesReportThatPreviewShows()
+        Dim page As String = "ApprovedRequests.aspx?category=Surgery&status=approved&fromdate=01/12/2026&todate=15/12/2026"
+        Dim jar As New CookieContainer
+        Dim opened = _site.Open(page, jar)
+        Assert.Contains("id=""imgbtn_pdf""", opened.Body)
+        Dim table As String = "<table><tr><th>Company</th><td>C1</td></tr></table>"
+
+        Dim clicked = _site.Open(page, jar, "__VIEWSTATE=" & HttpUtility.UrlEncode(Field(opened.Body, "__VIEWSTATE")) &
+                                 "&hidden_title=Surgery+approved&hidden_value=" & HttpUtility.UrlEncode(table) & "&imgbtn_pdf.x=4&imgbtn_pdf.y=4")
+
+        Dim sessionId As String = jar.GetCookies(New Uri(_site.BaseUrl))("ASP.NET_SessionId").Value
+        Assert.Contains("PrintPreview('PrintPreview.aspx?SessionId=" & sessionId & "');", clicked.Body)
+        Dim preview As String = _site.Open("PrintPreview.aspx?SessionId=" & sessionId, New CookieContainer).Body
+        Assert.Contains("<b>Surgery approved</b>", preview)
+        Assert.Contains(table, preview)
+        Assert.Contains("window.print()", preview)
+    End Sub
+
+    <Fact>
+    Public Sub PreviewWithoutSavedReportSaysSo()
+        Assert.Equal("No report is saved for this session.", _site.Open("PrintPreview.aspx?SessionId=none", New CookieContainer).Body)
+    End Sub
 End Class
