@@ -216,7 +216,7 @@ Namespace ASP
             ' this template. Until then txtFDate, txtTDate and imgbtn_pdf stay Nothing.
             panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control8))
             panel.ID = "UpdatePanel1"
-            TryCast(panel, IAttributeAccessor)?.SetAttribute("style", "width:100%; height: 100%; box-sizing: border-box;")
+            TryCast(CObj(panel), IAttributeAccessor)?.SetAttribute("style", "width:100%; height: 100%; box-sizing: border-box;")
             Return panel
         End Function
 
