@@ -216,6 +216,7 @@ Namespace ASP
             ' this template. Until then txtFDate, txtTDate and imgbtn_pdf stay Nothing.
             panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control8))
             panel.ID = "UpdatePanel1"
+            ' Mono's UpdatePanel takes no attributes; a cast from the panel's own type aborts its server, so cast the object.
             TryCast(CObj(panel), IAttributeAccessor)?.SetAttribute("style", "width:100%; height: 100%; box-sizing: border-box;")
             Return panel
         End Function
