@@ -77,16 +77,11 @@ Namespace ASP
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control2() As HtmlHead
             Dim pageHead As New HtmlHead("head")
-            Dim pageTitle As HtmlTitle = __BuildControl__control3()
-            Dim styleLink1, styleLink2, styleLink3 As HtmlLink
             Dim parser As IParserAccessor = pageHead
-            parser.AddParsedSubObject(pageTitle)
-            styleLink1 = __BuildControl__control4()
-            parser.AddParsedSubObject(styleLink1)
-            styleLink2 = __BuildControl__control5()
-            parser.AddParsedSubObject(styleLink2)
-            styleLink3 = __BuildControl__control6()
-            parser.AddParsedSubObject(styleLink3)
+            parser.AddParsedSubObject(__BuildControl__control3())
+            parser.AddParsedSubObject(__BuildControl__control4())
+            parser.AddParsedSubObject(__BuildControl__control5())
+            parser.AddParsedSubObject(__BuildControl__control6())
             ' The head's resource chunk starts at offset 0 and runs 1223 characters. The panel's
             ' first chunk begins at exactly 1223, so the chunks cover the string resource in
             ' order with no gaps. It is added after the three stylesheet links, so it follows them
@@ -190,21 +185,16 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Sub __BuildControl__control8(ByVal ctrl As Control)
-            Dim fromDateInput, toDateInput As HtmlInputText
-            Dim printButton As ImageButton
             Dim parser As IParserAccessor = ctrl
             ' The offsets continue from the head: 1223+142 = 1365, 1365+75 = 1440, 1440+34
             ' = 1474, and 1474+69 = 1543, where the form's chunk begins. Chunks and controls
             ' alternate, so the markup around each input depends on this order.
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1223, 142, True))
-            fromDateInput = __BuildControltxtFDate()
-            parser.AddParsedSubObject(fromDateInput)
+            parser.AddParsedSubObject(__BuildControltxtFDate())
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1365, 75, True))
-            toDateInput = __BuildControltxtTDate()
-            parser.AddParsedSubObject(toDateInput)
+            parser.AddParsedSubObject(__BuildControltxtTDate())
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1440, 34, True))
-            printButton = __BuildControlimgbtn_pdf()
-            parser.AddParsedSubObject(printButton)
+            parser.AddParsedSubObject(__BuildControlimgbtn_pdf())
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1474, 69, True))
         End Sub
 
@@ -339,66 +329,43 @@ Namespace ASP
             Dim form As New HtmlForm()
             form1 = form
             form.ID = "form1"
-            Dim typeHidden, fromDateHidden, toDateHidden, categoryHidden, companyHidden, tpaHidden, screenHidden As HtmlInputHidden
-            Dim valueLiteral As Literal
-            Dim modeHidden As HtmlInputHidden
-            Dim manager As ScriptManager
-            Dim progress As UpdateProgress
-            Dim panel As UpdatePanel
-            Dim valueHidden, titleHidden, valHidden, statusHidden As HtmlInputHidden
             Dim parser As IParserAccessor = form
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    "))
-            typeHidden = __BuildControlhdnType()
-            parser.AddParsedSubObject(typeHidden)
+            parser.AddParsedSubObject(__BuildControlhdnType())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    "))
-            modeHidden = __BuildControlhdnMode()
-            parser.AddParsedSubObject(modeHidden)
+            parser.AddParsedSubObject(__BuildControlhdnMode())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    "))
             ' The ScriptManager must come before the UpdateProgress and the UpdatePanel in the
             ' form, because they look it up when they initialise.
-            manager = __BuildControlScriptManager1()
-            parser.AddParsedSubObject(manager)
+            parser.AddParsedSubObject(__BuildControlScriptManager1())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "         "))
-            progress = __BuildControlUpdateProgess1()
-            parser.AddParsedSubObject(progress)
+            parser.AddParsedSubObject(__BuildControlUpdateProgess1())
             ' This chunk runs from 1543 to 1543+37 = 1580, where the next chunk begins. That
             ' one ends at 1580+42 = 1622.
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1543, 37, True))
-            panel = __BuildControlUpdatePanel1()
-            parser.AddParsedSubObject(panel)
+            parser.AddParsedSubObject(__BuildControlUpdatePanel1())
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1580, 42, True))
-            valueHidden = __BuildControlhidden_value()
-            parser.AddParsedSubObject(valueHidden)
+            parser.AddParsedSubObject(__BuildControlhidden_value())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
-            titleHidden = __BuildControlhidden_title()
-            parser.AddParsedSubObject(titleHidden)
+            parser.AddParsedSubObject(__BuildControlhidden_title())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
-            valHidden = __BuildControlhiddenVal()
-            parser.AddParsedSubObject(valHidden)
+            parser.AddParsedSubObject(__BuildControlhiddenVal())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
-            statusHidden = __BuildControlhidStatus()
-            parser.AddParsedSubObject(statusHidden)
+            parser.AddParsedSubObject(__BuildControlhidStatus())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
-            fromDateHidden = __BuildControlhidFromDate()
-            parser.AddParsedSubObject(fromDateHidden)
+            parser.AddParsedSubObject(__BuildControlhidFromDate())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
-            toDateHidden = __BuildControlhidToDate()
-            parser.AddParsedSubObject(toDateHidden)
+            parser.AddParsedSubObject(__BuildControlhidToDate())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
-            categoryHidden = __BuildControlhidCategory()
-            parser.AddParsedSubObject(categoryHidden)
+            parser.AddParsedSubObject(__BuildControlhidCategory())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
-            companyHidden = __BuildControlhidcompany()
-            parser.AddParsedSubObject(companyHidden)
+            parser.AddParsedSubObject(__BuildControlhidcompany())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
-            tpaHidden = __BuildControlhidtpa()
-            parser.AddParsedSubObject(tpaHidden)
+            parser.AddParsedSubObject(__BuildControlhidtpa())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "        "))
-            screenHidden = __BuildControlhdnScreen()
-            parser.AddParsedSubObject(screenHidden)
+            parser.AddParsedSubObject(__BuildControlhdnScreen())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
-            valueLiteral = __BuildControlltl_value()
-            parser.AddParsedSubObject(valueLiteral)
+            parser.AddParsedSubObject(__BuildControlltl_value())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    </div>" & vbCrLf & "    "))
             Return form
         End Function
@@ -411,17 +378,13 @@ Namespace ASP
             ' This is called before any control is added, so the chosen culture is already in
             ' effect while the tree is built.
             InitializeCulture()
-            Dim pageHead As HtmlHead
-            Dim form As HtmlForm
             Dim parser As IParserAccessor = ctrl
             ' The XHTML 1.0 Transitional doctype puts browsers in standards mode, which the
             ' percentage widths and box-sizing in the panel rely on.
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "<!DOCTYPE html PUBLIC ""-//W3C//DTD XHTML 1.0 Transitional//EN"" ""http://www.w3.org/TR/xhtml1/DTD/xhtml1-transitional.dtd"">" & vbCrLf & "<html xmlns=""http://www.w3.org/1999/xhtml"">" & vbCrLf))
-            pageHead = __BuildControl__control2()
-            parser.AddParsedSubObject(pageHead)
+            parser.AddParsedSubObject(__BuildControl__control2())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "<body>" & vbCrLf & "    "))
-            form = __BuildControlform1()
-            parser.AddParsedSubObject(form)
+            parser.AddParsedSubObject(__BuildControlform1())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <p>" & vbCrLf & "        &nbsp;</p>" & vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf))
         End Sub
 
