@@ -243,13 +243,13 @@ Partial Class PF_PFeedBackGeneration
         ltl_value.Text = sb.ToString & hidden_value.Value
         ''ADDED FOR PDF SESSION
         Dim sessionId As String = Session.SessionID
-        Dim txtLines As String
+        Dim reportFile As String
         Dim pathIP As String = Server.MapPath("~") & "/Insurance/ReportFolder"
-        txtLines = pathIP + sessionId + "Approved.txt"
-        If System.IO.File.Exists(txtLines) Then
-            FileSystem.Kill(txtLines)
+        reportFile = pathIP + sessionId + "Approved.txt"
+        If System.IO.File.Exists(reportFile) Then
+            FileSystem.Kill(reportFile)
         End If
-        Dim aFile As System.IO.StreamWriter = System.IO.File.CreateText(txtLines)
+        Dim aFile As System.IO.StreamWriter = System.IO.File.CreateText(reportFile)
         aFile.WriteLine(ltl_value.Text)
         aFile.Close()
         Dim url As String = "PrintPreview.aspx?SessionId=" + sessionId
